@@ -1,5 +1,6 @@
 Imports System.Globalization
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports Xunit
 
 ''' <summary>
@@ -35,6 +36,15 @@ Public Class SurgeryFollowuDataViewTests
         Assert.Equal({"Cardiac"}, page.Texts("cmbTemplate"))
         Assert.Equal({"1|Ejection fraction", "2|Heart rate", "3|Stroke scale"}, page.Heads())
         Assert.Empty(page.Columns())
+
+        ' Every control of the designer file is on the page (the empty column list renders none of
+        ' its rows), and the view's markup closes inside updMessage every div that it opens there.
+        Dim designer As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/surgeryfollowudataview.aspx.designer.vb"))
+        For Each control As Match In Regex.Matches(designer, "Protected WithEvents (\w+) As")
+            If control.Groups(1).Value <> "RptReportColumns" Then Assert.Contains(control.Groups(1).Value, page.Html)
+        Next
+        Dim panel As String = Regex.Match(page.Html, "<div id=""updMessage"">(.*)id=""hidRptTemplateID""", RegexOptions.Singleline).Groups(1).Value
+        Assert.Equal(Regex.Matches(panel, "<div").Count, Regex.Matches(panel, "</div>").Count)
     End Sub
 
     <Fact>
