@@ -92,9 +92,13 @@ install)
     ;;
 test)
     build
+    dotnet build tests -nologo -v q
     database "$TEST_DATABASE" no fresh
     rm -rf run/test-site && mkdir -p run && cp -r site run/test-site
     sed -i "s/Database=$DATABASE;/Database=$TEST_DATABASE;/" run/test-site/Web.config
+    # The test site also serves the tests' stand-in for the report that reads Session("ReportHeads").
+    cp tests/bin/Debug/net48/App.Tests.dll run/test-site/bin
+    sed -i 's|<system.web>|&<httpHandlers><add verb="GET" path="ReportHeads.axd" type="App.Tests.ReportHeadsHandler, App.Tests" /></httpHandlers>|' run/test-site/Web.config
     stop "$TEST_PORT"
     trap 'stop "$TEST_PORT"' EXIT
     serve "$here/run/test-site" "$TEST_PORT" "$TEST_FASTCGI_PORT"

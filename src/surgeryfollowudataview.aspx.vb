@@ -528,6 +528,8 @@ Partial Class EMR_SurgeryFollowuDataView
             If Not IsNothing(DestinationDT) Then
                 RptReportColumns.DataSource = DestinationDT
                 RptReportColumns.DataBind()
+                'Assign to Session Also
+                Session("ReportHeads") = DestinationDT
             End If
 
 

@@ -113,6 +113,14 @@ Public Class PageVisit
         Return form.Keys.Where(Function(k) k.EndsWith("$hidTfSlno")).Select(Function(k) form(k) & "|" & form(k.Replace("$hidTfSlno", "$hidTFData"))).ToList()
     End Function
 
+    ''' <summary>
+    ''' The columns that the page left in Session("ReportHeads") for the report, as Columns gives them.
+    ''' </summary>
+    Public Function ReportHeads() As List(Of String)
+        Dim url As New Uri(New Uri(Environment.GetEnvironmentVariable("PAGE_URL")), "/ReportHeads.axd")
+        Return client.GetStringAsync(url).Result.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).ToList()
+    End Function
+
     Public Function Value(ByVal id As String) As String
         Return Attribute(Regex.Match(Html, "<input[^>]*id=""" & id & """[^>]*>").Value, "value")
     End Function

@@ -184,6 +184,7 @@ Public Class SurgeryFollowuDataViewTests
         Assert.Equal("Cardiac", page.Value("txtRptHeader"))
         Assert.Equal("1", page.Value("hidRptTemplateID"))
         Assert.Equal({"Heart rate|2|D|1", "Chief Surgeon|CHIEFSURGEON|S|2", "Patient ID|PATIENTID|S|3"}, page.Columns())
+        Assert.Equal(page.Columns(), page.ReportHeads())
     End Sub
 
     <Fact>
