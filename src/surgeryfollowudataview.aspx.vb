@@ -66,8 +66,8 @@ Partial Class EMR_SurgeryFollowuDataView
             End If
 
         Catch ex As Exception
-            ' Every handler in this page catches and logs its exceptions without telling the user,
-            ' so a failed step leaves the controls as they were.
+            ' Every handler in this page catches and logs its exceptions, so a failed step leaves
+            ' the controls as they were. Only the save handler also warns the user.
             _genFun.AddToLogFile("Method Name : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception Name: " & ex.Message & " Exception Path : " & Request.RawUrl & " Exception Source : " & ex.Source, "", "", Nothing)
         End Try
 
@@ -490,6 +490,7 @@ Partial Class EMR_SurgeryFollowuDataView
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method Name : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception Name: " & ex.Message & " Exception Path : " & Request.RawUrl & " Exception Source : " & ex.Source, "", "", Nothing)
+            _genFun.RunScript(Me, "ShowError('Warning','Error on saving template');", False)
         End Try
 
     End Sub
