@@ -391,7 +391,7 @@ Namespace ASP
             btnLoadTemplate = ctrl
             ctrl.TemplateControl = Me
             ' type="button" does not submit the form. This button, and the Save and Clear buttons
-            ' below, act only through client script.
+            ' below, post back through the __doPostBack onclick rendered for their ServerClick.
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "button")
             ctrl.ID = "btnLoadTemplate"
             ctrl.Value = "Load"
@@ -404,8 +404,8 @@ Namespace ASP
             Dim ctrl As New HtmlInputButton()
             PATIENTID = ctrl
             ctrl.TemplateControl = Me
-            ' Like the other column buttons that follow, this is a plain button with no server
-            ' click handler. A click does not post the form by itself.
+            ' Like the other column buttons that follow, it posts back through the __doPostBack
+            ' onclick that ASP.NET renders for the code-behind's ServerClick handler.
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "button")
             ctrl.ID = "PATIENTID"
             ctrl.Value = "Patient ID"
@@ -834,8 +834,8 @@ Namespace ASP
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hidRPTColumnOrder"
-            ' Holds the bound order. txtOrder starts with the same value but can be edited, so
-            ' both the original and the entered order are posted.
+            ' Holds the order that the server reads. txtOrder starts with the same value, and the
+            ' page script copies an order typed there into this field.
             AddHandler ctrl.DataBinding, AddressOf __DataBinding__control26
             Return ctrl
         End Function
